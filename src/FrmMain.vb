@@ -1,0 +1,70 @@
+Imports System.Drawing.Imaging
+Imports System.IO
+
+Public Class FrmMain
+    ''' <summary>
+    ''' The picture open in the window; Nothing until File > Open loads one.
+    ''' </summary>
+    Public _ImageFile As ImageFile
+    ''' <summary>
+    ''' The format of each entry of FrmAnalysis's format list, in the same order.
+    ''' </summary>
+    Public _IFormat() As ImageFormat = {ImageFormat.Bmp, ImageFormat.Gif, ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Tiff}
+
+    ''' <summary>
+    ''' The index in _IFormat of the format that the file's extension names.
+    ''' </summary>
+    Public Function GetFormatIndex(filename As String) As Integer
+        Select Case Path.GetExtension(filename).ToLower
+            Case ".gif" : Return 1
+            Case ".jpg", ".jpeg" : Return 2
+            Case ".png" : Return 3
+            Case ".tif" : Return 4
+            Case Else : Return 0
+        End Select
+    End Function
+
+    Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
+        If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then OpenImage(OpenFileDialog1.FileName)
+    End Sub
+
+    Friend Sub OpenImage(filename As String)
+        If _ImageFile IsNot Nothing Then _ImageFile.Dispose()
+        _ImageFile = New ImageFile With {._Filename = filename}
+        ' A copy of the picture, so that the file is not kept locked.
+        Using Img As Image = Image.FromFile(filename)
+            _ImageFile.SetImage(New Bitmap(Img))
+        End Using
+        Controls.Add(_ImageFile)
+        ' Docked last, so that it fills the space below the menu.
+        _ImageFile.BringToFront()
+        For Each Item As ToolStripItem In ImageToolStripMenuItem.DropDownItems
+            Item.Enabled = True
+        Next
+    End Sub
+
+    ' Each dialog is new, so that its Load starts from the current picture.
+    Private Sub AlphaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlphaToolStripMenuItem.Click
+        Using Frm As New FrmAlpha
+            Frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub BlurToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BlurToolStripMenuItem.Click
+        Using Frm As New FrmBlur
+            Frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub HSLToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HSLToolStripMenuItem.Click
+        Using Frm As New FrmImageAdjustmentsHSL
+            Frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub AnalysisToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnalysisToolStripMenuItem.Click
+        Using Frm As New FrmAnalysis
+            Frm.ShowDialog(Me)
+        End Using
+    End Sub
+End Class
