@@ -44,27 +44,25 @@ Public Class FrmMain
     End Sub
 
     ' Each dialog is new, so that its Load starts from the current picture.
-    Private Sub AlphaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlphaToolStripMenuItem.Click
-        Using Frm As New FrmAlpha
+    Private Sub ShowTool(Frm As Form)
+        Using Frm
             Frm.ShowDialog(Me)
         End Using
+    End Sub
+
+    Private Sub AlphaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlphaToolStripMenuItem.Click
+        ShowTool(New FrmAlpha)
     End Sub
 
     Private Sub BlurToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BlurToolStripMenuItem.Click
-        Using Frm As New FrmBlur
-            Frm.ShowDialog(Me)
-        End Using
+        ShowTool(New FrmBlur)
     End Sub
 
     Private Sub HSLToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HSLToolStripMenuItem.Click
-        Using Frm As New FrmImageAdjustmentsHSL
-            Frm.ShowDialog(Me)
-        End Using
+        ShowTool(New FrmImageAdjustmentsHSL)
     End Sub
 
     Private Sub AnalysisToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnalysisToolStripMenuItem.Click
-        Using Frm As New FrmAnalysis
-            Frm.ShowDialog(Me)
-        End Using
+        ShowTool(New FrmAnalysis)
     End Sub
 End Class

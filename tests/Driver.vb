@@ -2,7 +2,6 @@ Imports System.Drawing.Imaging
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports System.Runtime.InteropServices
-Imports IES
 
 ' Windows Forms under Mono keeps one program on one thread at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>

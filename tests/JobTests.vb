@@ -1,6 +1,5 @@
 Imports System.Drawing.Imaging
 Imports System.IO
-Imports IES
 
 ''' <summary>
 ''' One test a job of shared/JOBS.md; the blur renders through WPF, which Mono lacks.

@@ -1,5 +1,4 @@
 Imports System.Drawing.Imaging
-Imports IES
 
 ''' <summary>
 ''' The rules that the jobs rest on.
