@@ -91,6 +91,7 @@ Public Class FrmBlur
                 Dim bmp As BitmapImage = New BitmapImage
                 Using mStream As New MemoryStream
                     Me.UneditedBMP.Save(mStream, ImageFormat.Png)
+                    mStream.Position = 0
                     bmp.BeginInit()
                     bmp.StreamSource = mStream
                     bmp.EndInit()
@@ -123,6 +124,7 @@ Public Class FrmBlur
 
                     Using outStream As New MemoryStream
                         encoder.Save(outStream)
+                        outStream.Position = 0
                         Using bmpT As New Bitmap(outStream)
                             Using g As Graphics = Graphics.FromImage(EditedBMP)
                                 g.Clear(System.Drawing.Color.Transparent)
