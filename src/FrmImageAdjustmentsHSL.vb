@@ -51,14 +51,14 @@ Public Class FrmImageAdjustmentsHSL
 #Region "laststate removed"
     'set defaults
     Private Sub BtnReset_Click(sender As Object, e As EventArgs) Handles BtnReset.Click
-        ' Hue and saturation reset without rendering. IsUneditedSet goes True before luminance, so
-        ' only its change renders. If luminance is already 0 no event fires and nothing renders
-        ' here.
+        ' The three resets fill their text boxes without rendering; one render follows, even
+        ' where no value changed.
         IsUneditedSet = False
         HueTrackBar.Value = 0
         SaturationTrackBar.Value = 0
-        IsUneditedSet = True
         LuminanceTrackBar.Value = 0
+        IsUneditedSet = True
+        RefreshImage()
     End Sub
 #End Region
 

@@ -62,6 +62,10 @@ Public Class RuleTests
                 Frm.BtnReset.PerformClick()
                 Assert.All(Bars, Sub(Bar) Assert.Equal(0, Bar.Value))
                 Assert.Equal({Orange.ToArgb}, Colours(Main._ImageFile.ImagePreview.Image))
+                ' Luminance already 0: the reset still renders.
+                Frm.HueTrackBar.Value = 120
+                Frm.BtnReset.PerformClick()
+                Assert.Equal({Orange.ToArgb}, Colours(Main._ImageFile.ImagePreview.Image))
             End Sub)
     End Sub
 
