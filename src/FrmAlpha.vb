@@ -53,6 +53,7 @@ Public Class FrmAlpha
             ' at full resolution before it is handed to the main image.
             UneditedBMP = OriginalBMP.Clone
             RefreshImage()
+            If EditedBMP Is Nothing Then Exit Sub
             FrmMain._ImageFile._BMP = OriginalBMP.Clone
             FrmMain._ImageFile.SetImage(EditedBMP)
 
@@ -108,6 +109,9 @@ Public Class FrmAlpha
                 g.Dispose()
 
             Catch ex As Exception
+                ' No result, so OK keeps the picture and the dialog open.
+                EditedBMP = Nothing
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub

@@ -57,6 +57,7 @@ Public Class FrmBlur
             ' resolution rather than being the small preview.
             UneditedBMP = OriginalBMP.Clone
             RefreshImage()
+            If EditedBMP Is Nothing Then Exit Sub
             FrmMain._ImageFile._BMP = OriginalBMP
 
             FrmMain._ImageFile.SetImage((EditedBMP))
@@ -138,7 +139,9 @@ Public Class FrmBlur
                 FrmMain._ImageFile.ImagePreview.Image = EditedBMP
                 FrmMain._ImageFile.Refresh()
             Catch ex As Exception
-
+                ' No result, so OK keeps the picture and the dialog open.
+                EditedBMP = Nothing
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
         Me.Cursor = System.Windows.Forms.Cursors.Arrow

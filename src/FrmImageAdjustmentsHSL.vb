@@ -87,6 +87,7 @@ Public Class FrmImageAdjustmentsHSL
             ' resolution. _BMP takes an unedited clone before SetImage receives the edited bitmap.
             UneditedBMP = DirectCast(OriginalBMP.Clone, Bitmap)
             RefreshImage()
+            If EditedBMP Is Nothing Then Exit Sub
             FrmMain._ImageFile._BMP = DirectCast(OriginalBMP.Clone, Bitmap)
             FrmMain._ImageFile.SetImage(EditedBMP)
             ' Stops VisibleChanged from restoring the original after OK.
@@ -264,6 +265,10 @@ Public Class FrmImageAdjustmentsHSL
                 FrmMain._ImageFile.Refresh()
                 Cursor = Cursors.Arrow
             Catch ex As Exception
+                ' No result, so OK keeps the picture and the dialog open.
+                EditedBMP = Nothing
+                Cursor = Cursors.Arrow
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub
