@@ -87,6 +87,7 @@ Public Class FrmAlpha
         If IsUneditedSet Then
             Try
                 'Apply changes
+                Dim PreviousBMP As Bitmap = EditedBMP
                 EditedBMP = New Bitmap(UneditedBMP.Width, UneditedBMP.Height)
                 Dim g As Graphics = Graphics.FromImage(EditedBMP)
                 g.Clear(Color.Transparent)
@@ -107,6 +108,8 @@ Public Class FrmAlpha
                 FrmMain._ImageFile.ImagePreview.Image = EditedBMP
                 FrmMain._ImageFile.Refresh()
                 g.Dispose()
+                ia.Dispose()
+                If PreviousBMP IsNot Nothing Then PreviousBMP.Dispose()
 
             Catch ex As Exception
                 ' No result, so OK keeps the picture and the dialog open.

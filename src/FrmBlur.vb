@@ -87,6 +87,7 @@ Public Class FrmBlur
             Try
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
+                Dim PreviousBMP As Bitmap = EditedBMP
                 EditedBMP = New Bitmap(UneditedBMP.Width, UneditedBMP.Height)
 
                 Dim bmp As BitmapImage = New BitmapImage
@@ -138,6 +139,7 @@ Public Class FrmBlur
                 FrmMain._ImageFile._BMP = EditedBMP
                 FrmMain._ImageFile.ImagePreview.Image = EditedBMP
                 FrmMain._ImageFile.Refresh()
+                If PreviousBMP IsNot Nothing Then PreviousBMP.Dispose()
             Catch ex As Exception
                 ' No result, so OK keeps the picture and the dialog open.
                 EditedBMP = Nothing

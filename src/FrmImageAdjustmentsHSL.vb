@@ -154,6 +154,7 @@ Public Class FrmImageAdjustmentsHSL
                 _Lum *= 255
 
                 'edited version
+                Dim PreviousBMP As Bitmap = EditedBMP
                 EditedBMP = New Bitmap(UneditedBMP)
                 ' New Bitmap(Image) yields 32bpp ARGB, so the loop steps 4 bytes per pixel. It
                 ' reads blue, green and red at offsets 0, 1 and 2 and leaves alpha at offset 3
@@ -263,6 +264,7 @@ Public Class FrmImageAdjustmentsHSL
                 FrmMain._ImageFile._BMP = EditedBMP
                 FrmMain._ImageFile.ImagePreview.Image = DirectCast(EditedBMP, Image)
                 FrmMain._ImageFile.Refresh()
+                If PreviousBMP IsNot Nothing Then PreviousBMP.Dispose()
                 Cursor = Cursors.Arrow
             Catch ex As Exception
                 ' No result, so OK keeps the picture and the dialog open.
