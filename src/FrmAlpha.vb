@@ -124,6 +124,10 @@ Public Class FrmAlpha
         Me.AcceptButton = ApplyAlpha
     End Sub
 
+    Private Sub AlphaTrackBar_GotFocus(sender As Object, e As System.EventArgs) Handles AlphaTrackBar.GotFocus
+        Me.AcceptButton = BtnOK
+    End Sub
+
     Private Sub AlphaTB_TextChanged(sender As System.Object, e As System.EventArgs) Handles AlphaTB.TextChanged
         ApplyAlpha.Enabled = (IsNumeric(AlphaTB.Text) AndAlso AlphaTrackBar.Value <> CInt(AlphaTB.Text) AndAlso CInt(AlphaTB.Text) >= AlphaTrackBar.Minimum AndAlso CInt(AlphaTB.Text) <= AlphaTrackBar.Maximum)
     End Sub

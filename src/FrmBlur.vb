@@ -153,6 +153,10 @@ Public Class FrmBlur
         Me.AcceptButton = ApplyBlur
     End Sub
 
+    Private Sub BlurTrackBar_GotFocus(sender As Object, e As EventArgs) Handles BlurTrackBar.GotFocus
+        Me.AcceptButton = BtnOK
+    End Sub
+
     Private Sub BlurRadiusTB_TextChanged(sender As Object, e As EventArgs) Handles BlurRadiusTB.TextChanged
         ' Apply is enabled only for a whole number within the slider range that differs from the
         ' current value.

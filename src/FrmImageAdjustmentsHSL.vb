@@ -287,6 +287,9 @@ Public Class FrmImageAdjustmentsHSL
     Private Sub LumTB_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles LumTB.GotFocus
         Me.AcceptButton = ApplyLum
     End Sub
+    Private Sub TrackBar_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles HueTrackBar.GotFocus, SaturationTrackBar.GotFocus, LuminanceTrackBar.GotFocus
+        Me.AcceptButton = BtnOK
+    End Sub
 
     'shift apply button based on whether there is something to change
     Private Sub HueTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HueTB.TextChanged
