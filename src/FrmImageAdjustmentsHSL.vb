@@ -17,8 +17,8 @@ Public Class FrmImageAdjustmentsHSL
     ''' <summary>
     ''' Reciprocals let the pixel loop multiply instead of divide.
     ''' </summary>
-    Private Const _Con60 As Double = 1 / 60
-    Private Const _Con255 As Double = 1 / 255
+    Private Const _Inverse60 As Double = 1 / 60
+    Private Const _Inverse255 As Double = 1 / 255
 
     'initialization code
     Private Sub FrmImageAdjustments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -128,8 +128,8 @@ Public Class FrmImageAdjustmentsHSL
                 'major speedup from lockbits and arrays instead of get/setpixel
                 Dim mData As BitmapData
                 Dim ptr As IntPtr
-                Dim Buffer2() As Byte
-                Dim AA As Integer
+                Dim Pixels() As Byte
+                Dim Offset As Integer
                 Dim _DeltaMax, HLS_H, HLS_L, HLS_S As Double
                 Dim _MinVal, _MaxVal, _R, _G, _B As Double
 
@@ -161,13 +161,13 @@ Public Class FrmImageAdjustmentsHSL
                 ' untouched.
                 mData = EditedBMP.LockBits(New Rectangle(0, 0, UneditedBMP.Width, UneditedBMP.Height), ImageLockMode.ReadWrite, EditedBMP.PixelFormat)
                 ptr = mData.Scan0
-                ReDim Buffer2((mData.Stride * mData.Height) - 1)
-                Marshal.Copy(ptr, Buffer2, 0, Buffer2.Length)
+                ReDim Pixels((mData.Stride * mData.Height) - 1)
+                Marshal.Copy(ptr, Pixels, 0, Pixels.Length)
 
-                For AA = 0 To UBound(Buffer2) Step 4
-                    _R = Buffer2(AA + 2)
-                    _G = Buffer2((AA) + 1)
-                    _B = Buffer2((AA))
+                For Offset = 0 To UBound(Pixels) Step 4
+                    _R = Pixels(Offset + 2)
+                    _G = Pixels((Offset) + 1)
+                    _B = Pixels((Offset))
 
                     'RGB to HSL
                     _MinVal = Math.Min(Math.Min(_R, _B), _G)
@@ -224,39 +224,39 @@ Public Class FrmImageAdjustmentsHSL
                         _G = HLS_L
                         _B = HLS_L
                     Else
-                        Dim ftmp2 As Double
-                        Dim ftmp4 As Double
-                        Dim ftmp3 As Double
+                        Dim _Upper As Double
+                        Dim _Lower As Double
+                        Dim _Range As Double
 
-                        ' ftmp2 is the upper and ftmp4 the lower channel bound, rescaled by
-                        ' _Con255 because L and S are on a 0–255 scale. For L=125 and S=153:
-                        ' ftmp2=125*408/255=200, ftmp4=50, ftmp3=150. Both bounds stay within
-                        ' 0–255, so the rounded results fit a Byte.
-                        ftmp2 = If(HLS_L < 127.5, _Con255 * HLS_L * (255.0 + HLS_S), HLS_L + HLS_S - (_Con255 * HLS_S * HLS_L))
-                        ftmp4 = 2.0 * HLS_L - ftmp2
-                        ftmp3 = ftmp2 - ftmp4
+                        ' The channel bounds, rescaled by _Inverse255 because L and S are on a
+                        ' 0–255 scale. For L=125 and S=153: _Upper=125*408/255=200, _Lower=50,
+                        ' _Range=150. Both bounds stay within 0–255, so the rounded results fit a
+                        ' Byte.
+                        _Upper = If(HLS_L < 127.5, _Inverse255 * HLS_L * (255.0 + HLS_S), HLS_L + HLS_S - (_Inverse255 * HLS_S * HLS_L))
+                        _Lower = 2.0 * HLS_L - _Upper
+                        _Range = _Upper - _Lower
 
                         ' Red is sampled at hue+120 degrees, green at hue, blue at hue-120. The
                         ' hex thresholds are 60, 180 and 240 degrees. With H=20 from the pixel
                         ' example, R=200, G=100 and B=50, which returns the input unchanged.
-                        Dim _ftmp5 As Double = &H78 + HLS_H
-                        If _ftmp5 >= 360 Then _ftmp5 -= 360
+                        Dim _ChannelHue As Double = &H78 + HLS_H
+                        If _ChannelHue >= 360 Then _ChannelHue -= 360
                         'find R
-                        If _ftmp5 < &H3C Then _R = ftmp4 + ftmp3 * _ftmp5 * _Con60 Else If _ftmp5 < &HB4 Then _R = ftmp2 Else If _ftmp5 < &HF0 Then _R = ftmp4 + ftmp3 * (4.0 - _ftmp5 * _Con60) Else _R = ftmp4
-                        _ftmp5 = 0.0 + HLS_H
-                        If _ftmp5 < &H3C Then _G = ftmp4 + ftmp3 * _ftmp5 * _Con60 Else If _ftmp5 < &HB4 Then _G = ftmp2 Else If _ftmp5 < &HF0 Then _G = ftmp4 + ftmp3 * (4.0 - _ftmp5 * _Con60) Else _G = ftmp4
-                        _ftmp5 = -&H78 + HLS_H
-                        If _ftmp5 < 0 Then _ftmp5 += 360
-                        If _ftmp5 < &H3C Then _B = ftmp4 + ftmp3 * _ftmp5 * _Con60 Else If _ftmp5 < &HB4 Then _B = ftmp2 Else If _ftmp5 < &HF0 Then _B = ftmp4 + ftmp3 * (4.0 - _ftmp5 * _Con60) Else _B = ftmp4
+                        If _ChannelHue < &H3C Then _R = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < &HB4 Then _R = _Upper Else If _ChannelHue < &HF0 Then _R = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _R = _Lower
+                        _ChannelHue = 0.0 + HLS_H
+                        If _ChannelHue < &H3C Then _G = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < &HB4 Then _G = _Upper Else If _ChannelHue < &HF0 Then _G = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _G = _Lower
+                        _ChannelHue = -&H78 + HLS_H
+                        If _ChannelHue < 0 Then _ChannelHue += 360
+                        If _ChannelHue < &H3C Then _B = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < &HB4 Then _B = _Upper Else If _ChannelHue < &HF0 Then _B = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _B = _Lower
                     End If
 
-                    Buffer2(AA + 2) = CByte(Math.Round(_R))
-                    Buffer2(AA + 1) = CByte(Math.Round(_G))
-                    Buffer2((AA)) = CByte(Math.Round(_B))
+                    Pixels(Offset + 2) = CByte(Math.Round(_R))
+                    Pixels(Offset + 1) = CByte(Math.Round(_G))
+                    Pixels((Offset)) = CByte(Math.Round(_B))
 
                 Next
 
-                Marshal.Copy(Buffer2, 0, ptr, Buffer2.Length)
+                Marshal.Copy(Pixels, 0, ptr, Pixels.Length)
                 EditedBMP.UnlockBits(mData)
 
                 ' The preview replaces the main window's bitmap directly. Cancel relies on
