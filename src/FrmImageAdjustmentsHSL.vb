@@ -166,8 +166,8 @@ Public Class FrmImageAdjustmentsHSL
 
                 For Offset = 0 To UBound(Pixels) Step 4
                     _R = Pixels(Offset + 2)
-                    _G = Pixels((Offset) + 1)
-                    _B = Pixels((Offset))
+                    _G = Pixels(Offset + 1)
+                    _B = Pixels(Offset)
 
                     'RGB to HSL
                     _MinVal = Math.Min(Math.Min(_R, _B), _G)
@@ -180,25 +180,25 @@ Public Class FrmImageAdjustmentsHSL
                     ' A grey pixel has no hue or saturation. This branch also avoids dividing by a
                     ' zero delta.
                     If _DeltaMax = 0 Then
-                        HLS_H = (0)
-                        HLS_S = (0)
+                        HLS_H = 0
+                        HLS_S = 0
                     Else
                         'Sat         
                         If HLS_L < 127.5 Then
                             ' Saturation is on a 0–255 scale. For R=200, G=100, B=50: delta=150
                             ' and L=125, so S=255*150/250=153. Hue is 60*(100-50)/150=20.
-                            HLS_S = CDbl(255.0 * _DeltaMax / (_MaxVal + _MinVal))
+                            HLS_S = 255.0 * _DeltaMax / (_MaxVal + _MinVal)
                         Else
-                            HLS_S = CDbl(255.0 * _DeltaMax / ((510 - _MaxVal) - _MinVal))
+                            HLS_S = 255.0 * _DeltaMax / ((510 - _MaxVal) - _MinVal)
                         End If
 
                         'Hue    
                         If _MaxVal = _R Then
-                            HLS_H = CDbl(0.0 + 60.0 * (_G - _B) / _DeltaMax)
+                            HLS_H = 0.0 + 60.0 * (_G - _B) / _DeltaMax
                         ElseIf _MaxVal = _G Then
-                            HLS_H = CDbl(120.0 + 60.0 * (_B - _R) / _DeltaMax)
+                            HLS_H = 120.0 + 60.0 * (_B - _R) / _DeltaMax
                         ElseIf _MaxVal = _B Then
-                            HLS_H = CDbl(240.0 + 60.0 * (_R - _G) / _DeltaMax)
+                            HLS_H = 240.0 + 60.0 * (_R - _G) / _DeltaMax
                         End If
 
                         If HLS_H < 0 Then HLS_H += 360
@@ -237,22 +237,22 @@ Public Class FrmImageAdjustmentsHSL
                         _Range = _Upper - _Lower
 
                         ' Red is sampled at hue+120 degrees, green at hue, blue at hue-120. The
-                        ' hex thresholds are 60, 180 and 240 degrees. With H=20 from the pixel
+                        ' thresholds are 60, 180 and 240 degrees. With H=20 from the pixel
                         ' example, R=200, G=100 and B=50, which returns the input unchanged.
-                        Dim _ChannelHue As Double = &H78 + HLS_H
+                        Dim _ChannelHue As Double = 120 + HLS_H
                         If _ChannelHue >= 360 Then _ChannelHue -= 360
                         'find R
-                        If _ChannelHue < &H3C Then _R = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < &HB4 Then _R = _Upper Else If _ChannelHue < &HF0 Then _R = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _R = _Lower
+                        If _ChannelHue < 60 Then _R = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < 180 Then _R = _Upper Else If _ChannelHue < 240 Then _R = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _R = _Lower
                         _ChannelHue = 0.0 + HLS_H
-                        If _ChannelHue < &H3C Then _G = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < &HB4 Then _G = _Upper Else If _ChannelHue < &HF0 Then _G = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _G = _Lower
-                        _ChannelHue = -&H78 + HLS_H
+                        If _ChannelHue < 60 Then _G = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < 180 Then _G = _Upper Else If _ChannelHue < 240 Then _G = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _G = _Lower
+                        _ChannelHue = -120 + HLS_H
                         If _ChannelHue < 0 Then _ChannelHue += 360
-                        If _ChannelHue < &H3C Then _B = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < &HB4 Then _B = _Upper Else If _ChannelHue < &HF0 Then _B = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _B = _Lower
+                        If _ChannelHue < 60 Then _B = _Lower + _Range * _ChannelHue * _Inverse60 Else If _ChannelHue < 180 Then _B = _Upper Else If _ChannelHue < 240 Then _B = _Lower + _Range * (4.0 - _ChannelHue * _Inverse60) Else _B = _Lower
                     End If
 
                     Pixels(Offset + 2) = CByte(Math.Round(_R))
                     Pixels(Offset + 1) = CByte(Math.Round(_G))
-                    Pixels((Offset)) = CByte(Math.Round(_B))
+                    Pixels(Offset) = CByte(Math.Round(_B))
 
                 Next
 
