@@ -134,7 +134,7 @@ Public Class FrmAlpha
 
     Private Sub ApplyAlpha_Click(sender As System.Object, e As System.EventArgs) Handles ApplyAlpha.Click
         If IsNumeric(AlphaTB.Text) Then
-            If AlphaTrackBar.Value.ToString <> CInt(AlphaTB.Text) AndAlso CInt(AlphaTB.Text) >= AlphaTrackBar.Minimum AndAlso CInt(AlphaTB.Text) <= AlphaTrackBar.Maximum Then
+            If AlphaTrackBar.Value <> CInt(AlphaTB.Text) AndAlso CInt(AlphaTB.Text) >= AlphaTrackBar.Minimum AndAlso CInt(AlphaTB.Text) <= AlphaTrackBar.Maximum Then
                 AlphaTrackBar.Value = AlphaTB.Text
             End If
         End If

@@ -36,7 +36,7 @@ Public Class FrmAnalysis
         QualityLabel.Visible = iQuality.Visible
         ' Both combos share this handler. A quality change is ignored unless JPEG (index 2) is
         ' chosen, and this covers Load setting the quality before iFormat has a selection.
-        If sender.Name.ToString = "iQuality" And Not iQuality.Visible Then Exit Sub
+        If sender.Name = "iQuality" And Not iQuality.Visible Then Exit Sub
         Using MS As New MemoryStream
             If iFormat.SelectedIndex = 2 Then
                 JpegEncoder = GetEncoder(ImageFormat.Jpeg)
@@ -51,7 +51,7 @@ Public Class FrmAnalysis
             MS.Flush()
             _size = MS.Length
         End Using
-        iFileSize.Text = NormalizeByte((_size))
+        iFileSize.Text = NormalizeByte(_size)
 
         UploadGridView.Rows.Clear()
         UploadGridView.Rows.Add(5)

@@ -60,7 +60,7 @@ Public Class FrmBlur
             If EditedBMP Is Nothing Then Exit Sub
             FrmMain._ImageFile._BMP = OriginalBMP
 
-            FrmMain._ImageFile.SetImage((EditedBMP))
+            FrmMain._ImageFile.SetImage(EditedBMP)
             _Reverse = False
         End If
 
@@ -160,13 +160,13 @@ Public Class FrmBlur
     Private Sub BlurRadiusTB_TextChanged(sender As Object, e As EventArgs) Handles BlurRadiusTB.TextChanged
         ' Apply is enabled only for a whole number within the slider range that differs from the
         ' current value.
-        ApplyBlur.Enabled = If(IsNumeric(BlurRadiusTB.Text) AndAlso BlurTrackBar.Value <> CInt(BlurRadiusTB.Text) AndAlso CInt(BlurRadiusTB.Text) >= BlurTrackBar.Minimum AndAlso CInt(BlurRadiusTB.Text) <= BlurTrackBar.Maximum, 1, 0)
+        ApplyBlur.Enabled = (IsNumeric(BlurRadiusTB.Text) AndAlso BlurTrackBar.Value <> CInt(BlurRadiusTB.Text) AndAlso CInt(BlurRadiusTB.Text) >= BlurTrackBar.Minimum AndAlso CInt(BlurRadiusTB.Text) <= BlurTrackBar.Maximum)
 
     End Sub
 
     Private Sub ApplyBlur_Click(sender As Object, e As EventArgs) Handles ApplyBlur.Click
         If IsNumeric(BlurRadiusTB.Text) Then
-            If CDbl(BlurTrackBar.Value.ToString) <> CInt(BlurRadiusTB.Text) Then
+            If BlurTrackBar.Value <> CInt(BlurRadiusTB.Text) Then
                 If CInt(BlurRadiusTB.Text) >= BlurTrackBar.Minimum AndAlso CInt(BlurRadiusTB.Text) <= BlurTrackBar.Maximum Then
                     BlurTrackBar.Value = CInt(BlurRadiusTB.Text)
                 End If

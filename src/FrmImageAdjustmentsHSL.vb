@@ -114,7 +114,7 @@ Public Class FrmImageAdjustmentsHSL
         ' the main window.
         If Me.Visible = False And _Reverse = True And IsUneditedSet Then
             FrmMain._ImageFile._BMP = OriginalBMP
-            FrmMain._ImageFile.ImagePreview.Image = DirectCast(OriginalBMP, Image)
+            FrmMain._ImageFile.ImagePreview.Image = OriginalBMP
         End If
         FrmMain.Refresh()
     End Sub
@@ -262,7 +262,7 @@ Public Class FrmImageAdjustmentsHSL
                 ' The preview replaces the main window's bitmap directly. Cancel relies on
                 ' OriginalBMP to undo this.
                 FrmMain._ImageFile._BMP = EditedBMP
-                FrmMain._ImageFile.ImagePreview.Image = DirectCast(EditedBMP, Image)
+                FrmMain._ImageFile.ImagePreview.Image = EditedBMP
                 FrmMain._ImageFile.Refresh()
                 If PreviousBMP IsNot Nothing Then PreviousBMP.Dispose()
                 Cursor = Cursors.Arrow
@@ -307,7 +307,7 @@ Public Class FrmImageAdjustmentsHSL
     'apply textbox values to trackbar
     Private Sub ApplyHue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyHue.Click
         If IsNumeric(HueTB.Text) Then
-            If HueTrackBar.Value.ToString() <> CInt(HueTB.Text) AndAlso (CInt(HueTB.Text) >= HueTrackBar.Minimum AndAlso CInt(HueTB.Text) <= HueTrackBar.Maximum) Then
+            If HueTrackBar.Value <> CInt(HueTB.Text) AndAlso (CInt(HueTB.Text) >= HueTrackBar.Minimum AndAlso CInt(HueTB.Text) <= HueTrackBar.Maximum) Then
                 HueTrackBar.Value = CInt(HueTB.Text)
             End If
         End If
@@ -316,7 +316,7 @@ Public Class FrmImageAdjustmentsHSL
     End Sub
     Private Sub ApplySat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplySat.Click
         If IsNumeric(SatTB.Text) Then
-            If SaturationTrackBar.Value.ToString() <> CInt(SatTB.Text) AndAlso (CInt(SatTB.Text) >= SaturationTrackBar.Minimum AndAlso CInt(SatTB.Text) <= SaturationTrackBar.Maximum) Then
+            If SaturationTrackBar.Value <> CInt(SatTB.Text) AndAlso (CInt(SatTB.Text) >= SaturationTrackBar.Minimum AndAlso CInt(SatTB.Text) <= SaturationTrackBar.Maximum) Then
                 SaturationTrackBar.Value = CInt(SatTB.Text)
             End If
         End If
@@ -324,7 +324,7 @@ Public Class FrmImageAdjustmentsHSL
     End Sub
     Private Sub ApplyLum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyLum.Click
         If IsNumeric(LumTB.Text) Then
-            If LuminanceTrackBar.Value.ToString() <> CInt(LumTB.Text) AndAlso (CInt(LumTB.Text) >= LuminanceTrackBar.Minimum AndAlso CInt(LumTB.Text) <= LuminanceTrackBar.Maximum) Then
+            If LuminanceTrackBar.Value <> CInt(LumTB.Text) AndAlso (CInt(LumTB.Text) >= LuminanceTrackBar.Minimum AndAlso CInt(LumTB.Text) <= LuminanceTrackBar.Maximum) Then
                 LuminanceTrackBar.Value = CInt(LumTB.Text)
             End If
         End If
