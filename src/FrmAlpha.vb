@@ -70,7 +70,7 @@ Public Class FrmAlpha
         RefreshImage()
     End Sub
 
-    Private Sub FrmImageAdjustments_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub FrmAlpha_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible And Me._Reverse Then  ' Means that the form is going back into hidden
             ' Any hide while _Reverse is True, such as Cancel, puts the original image back.
             If IsUneditedSet Then
@@ -142,7 +142,7 @@ Public Class FrmAlpha
         AlphaTB_TextChanged(Nothing, Nothing)
     End Sub
 
-    Private Sub N_KeyPress(sender As System.Windows.Forms.Control, e As System.Windows.Forms.KeyPressEventArgs) Handles AlphaTB.KeyPress
+    Private Sub Numeric_KeyPress(sender As System.Windows.Forms.Control, e As System.Windows.Forms.KeyPressEventArgs) Handles AlphaTB.KeyPress
         ' Only digits, backspace (8) and minus (45) get through.
         If Not Asc(e.KeyChar) = 8 And Not Asc(e.KeyChar) = 45 Then
             If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then

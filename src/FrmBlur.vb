@@ -72,7 +72,7 @@ Public Class FrmBlur
         RefreshImage()
 
     End Sub
-    Private Sub FrmImageAdjustments_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub FrmBlur_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         ' Closing by any path but OK puts the original bitmap back.
         If Not Me.Visible And _Reverse And IsUneditedSet Then
             FrmMain._ImageFile._BMP = OriginalBMP
@@ -176,7 +176,7 @@ Public Class FrmBlur
     End Sub
 
 
-    Private Sub N_KeyPress(ByVal sender As System.Windows.Forms.Control, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles BlurRadiusTB.KeyPress
+    Private Sub Numeric_KeyPress(ByVal sender As System.Windows.Forms.Control, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles BlurRadiusTB.KeyPress
         ' Only backspace and the digits 0 to 9 get through. Pasted text skips KeyPress, which is
         ' why the other handlers still call IsNumeric.
         If Asc(e.KeyChar) <> 8 Then If (Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57) Then e.Handled = True

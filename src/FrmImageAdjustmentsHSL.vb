@@ -332,7 +332,7 @@ Public Class FrmImageAdjustmentsHSL
     End Sub
 #End Region
 
-    Private Sub N_KeyPress(ByVal sender As System.Windows.Forms.Control, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LumTB.KeyPress, SatTB.KeyPress, HueTB.KeyPress
+    Private Sub Numeric_KeyPress(ByVal sender As System.Windows.Forms.Control, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LumTB.KeyPress, SatTB.KeyPress, HueTB.KeyPress
         ' Backspace (8), minus (45) and digits (48–57) are the only accepted keys.
         If Not Asc(e.KeyChar) = 8 And Not Asc(e.KeyChar) = 45 Then
             If (Asc(e.KeyChar) < 48) Or _
