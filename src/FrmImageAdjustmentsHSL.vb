@@ -28,7 +28,7 @@ Public Class FrmImageAdjustmentsHSL
         OriginalBMP = New Bitmap(FrmMain._ImageFile._Bitmap)
         ' Pictures over 400x400 pixels are scaled so the longer side is MaxSize. For example,
         ' 1600x1200 becomes 400x300 for the live preview.
-        If (OriginalBMP.Width * OriginalBMP.Height) > (400 * 400) Then
+        If (OriginalBMP.Width * OriginalBMP.Height) > (MaxSize * MaxSize) Then
             If OriginalBMP.Width > OriginalBMP.Height Then
                 UneditedBMP = New Bitmap(OriginalBMP, New Size(MaxSize, MaxSize * OriginalBMP.Height / OriginalBMP.Width))
             Else
