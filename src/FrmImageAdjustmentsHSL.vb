@@ -48,7 +48,6 @@ Public Class FrmImageAdjustmentsHSL
         _Reverse = True
     End Sub
 
-#Region "laststate removed"
     'set defaults
     Private Sub BtnReset_Click(sender As Object, e As EventArgs) Handles BtnReset.Click
         ' The three resets fill their text boxes without rendering; one render follows, even
@@ -60,7 +59,6 @@ Public Class FrmImageAdjustmentsHSL
         IsUneditedSet = True
         RefreshImage()
     End Sub
-#End Region
 
     Private Sub HueLabel_RightClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HueLabel.Click
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
@@ -275,7 +273,6 @@ Public Class FrmImageAdjustmentsHSL
         End If
     End Sub
 
-#Region "laststate removed"
     'textbox focus, set default apply button
     Private Sub HueTB_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles HueTB.GotFocus
         ' Pressing Enter in a value box triggers its Apply button instead of OK.
@@ -330,7 +327,6 @@ Public Class FrmImageAdjustmentsHSL
         End If
         LumTB_TextChanged(Nothing, Nothing)
     End Sub
-#End Region
 
     Private Sub Numeric_KeyPress(ByVal sender As System.Windows.Forms.Control, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LumTB.KeyPress, SatTB.KeyPress, HueTB.KeyPress
         ' Backspace (8), minus (45) and digits (48–57) are the only accepted keys.
