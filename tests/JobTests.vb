@@ -2,7 +2,8 @@ Imports System.Drawing.Imaging
 Imports System.IO
 
 ''' <summary>
-''' One test a job of shared/JOBS.md; the blur renders through WPF, which Mono lacks.
+''' One test for each thing a user does with the program; the blur renders through WPF, which
+''' Mono lacks.
 ''' </summary>
 Public Class JobTests
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 
 ''' <summary>
-''' The rules that the jobs rest on.
+''' The rules that the main window and its dialogs rest on.
 ''' </summary>
 Public Class RuleTests
     <Fact>
